@@ -140,7 +140,7 @@ Public Class ICItemUnits
 	Private Sub cmdNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNew.Click
 		Dim rSet As DataTable
 		' The next code is max + 1, and an empty table gives 1. For example, a max of 7 gives 8.
-		' The code is only taken at save time.
+		' Save works the code out again, as another user may have taken it meanwhile.
 		itemunitcode.Text = 0
 		mQuery = "Select max(itemunitcode) As MaxCode From ICItemUnits "
 		rSet = getdata(dsnCompType, dsnCompStr, mQuery)
@@ -177,7 +177,7 @@ Public Class ICItemUnits
 			Exit Sub
 		End If
 		SaveRec = True
-		If Len(Trim(itemunitcode.Text)) <= 0 Then
+		If Len(Trim(itemunitcode.Text)) <= 0 Or CurRec = VariantType.Empty Then
 			itemunitcode.Text = 0
 			mQuery = "Select max(itemunitcode) as MaxCode From ICItemUnits "
 			rSet = getdata(dsnCompType, dsnCompStr, mQuery)
@@ -190,9 +190,9 @@ Public Class ICItemUnits
 		End If
 		mQuery = "Select itemunitcode from ICItemUnits where itemunitcode=" & Val(itemunitcode.Text) & " "
 		rSet = getdata(dsnCompType, dsnCompStr, mQuery)
-		' A stub row is inserted only when the code is absent. If the code exists by now, the
-		' update below writes onto that row.
-		If rSet.Rows.Count <= 0 Then
+		' A new unit always inserts its stub row, so a code taken by now fails on the key instead
+		' of being written over; an edit updates its existing row.
+		If rSet.Rows.Count <= 0 Or CurRec = VariantType.Empty Then
 			mQuery = "Insert Into ICItemUnits"
 			mQuery += "(itemunitcode,iscancel) "
 			mQuery += "values(" & Val(itemunitcode.Text) & ","
@@ -204,6 +204,8 @@ Public Class ICItemUnits
 				MsgBox(sErrMessage, MsgBoxStyle.OkOnly)
 				Exit Sub
 			End If
+			' The row is now this entry's own: a save again after an error updates it.
+			CurRec = VariantType.Null
 		End If
 		If SaveRec Then
 			' Apostrophes are removed rather than escaped, so a saved description never contains
@@ -257,8 +259,8 @@ Public Class ICItemUnits
 	Private Sub FindNow()
 		Dim nosearch As Boolean
 
-		' Every search clears the current code, so a reload or search drops the selection.
-		itemunitcode.Text = 0
+		' A search clears the current code only when no unit is picked or being entered.
+		If AddMode = VariantType.Empty And CurRec <= 0 Then itemunitcode.Text = 0
 		' Grid setup indexes columns 0 and 1, and the double-click handler reads the "UnitCode"
 		' alias. Keep the column order and aliases in step with this query.
 		mFindQuery = "select itemunitcode as UnitCode,itemunitdesc as Description from ICItemUnits "

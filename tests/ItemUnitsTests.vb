@@ -135,11 +135,17 @@ Public Class ItemUnitsTests
 		Assert.Equal("1", Ctl("itemunitcode").Text)
 		Assert.False(Ctl("itemunitdesc").ReadOnly)
 		Ctl("itemunitdesc").Text = "Bo'x "
+		Ctl("FindStr").Text = "x"
 		Ctl("cmdSav").PerformClick()
 		Assert.Equal("1,Box,0,0;", Stored())
 		Assert.Equal("1 Box;", Listed())
 		Ctl("cmdNew").PerformClick()
 		Assert.Equal("2", Ctl("itemunitcode").Text)
+		' Another user takes the proposed code before the save.
+		exec_sql(dsnCompType, dsnCompStr, "insert into ICItemUnits values (2,'Piece',0,0)")
+		Ctl("itemunitdesc").Text = "Crate"
+		Assert.Equal("", ClickAnswered("cmdSav"))
+		Assert.Equal("1,Box,0,0;2,Piece,0,0;3,Crate,0,0;", Stored())
 	End Sub
 
 	<Fact>
@@ -162,6 +168,9 @@ Public Class ItemUnitsTests
 		Assert.Contains("SQL syntax", sErrMessage)
 		Assert.Equal("1,,,0;", Stored())
 		Assert.True(Ctl("cmdSav").Enabled)
+		Ctl("itemunitdesc").Text = "Box"
+		Ctl("cmdSav").PerformClick()
+		Assert.Equal("1,Box,0,0;", Stored())
 	End Sub
 
 	<Fact>
@@ -169,6 +178,7 @@ Public Class ItemUnitsTests
 		SetRows("insert into ICItemUnits values (1,'Box',0,0),(2,'Piece',0,0)")
 		Open()
 		Pick(1)
+		Ctl("FindStr").Text = "Pi"
 		Ctl("cmdEdt").PerformClick()
 		Assert.False(Ctl("itemunitdesc").ReadOnly)
 		Ctl("itemunitdesc").Text = "Pieces"
