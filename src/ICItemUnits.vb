@@ -47,7 +47,7 @@ Public Class ICItemUnits
 	''' Re-centres the form on the working area of its current screen after every resize. For
 	''' example, a working height of 1040 and a form height of 437 give a top of 302.
 	''' </summary>
-	Private Sub GLChrtCtrl_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+	Private Sub ICItemUnits_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 		Dim desktopsize As Rectangle
 		desktopsize = Screen.FromControl(Me).WorkingArea()
 		Me.Top = desktopsize.Top + CInt((desktopsize.Height / 2) - (Me.Height / 2))
