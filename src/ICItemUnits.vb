@@ -24,7 +24,7 @@ Public Class ICItemUnits
 		Dim KeyCode As Keys = CType(msg.WParam.ToInt32, Keys)
 		Select Case KeyCode
 			Case Keys.Enter
-				Dim afind As String = Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+				Dim afind As String = Me.ActiveControl.GetType.Name.Trim.ToUpper
 				If afind = "TextBox".ToUpper Then
 					SendKeys.Send("{tab}")
 					Return True
@@ -56,16 +56,14 @@ Public Class ICItemUnits
 	End Sub
 
 	Private Sub ICItemUnits_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-		Dim vers, asmfileinfo
-		Dim modPath As String
+		Dim asmfileinfo
 		Dim asmName As String
-		Dim rSet As DataTable
 		Dim FileVersionNumber As String = ""
 		asmName = Me.GetType.Assembly.GetName.Name
 		asmName = asmName & ".dll"
 		If System.IO.File.Exists(sComponentPath & "\" & asmName) Then
 			asmfileinfo = FileVersionInfo.GetVersionInfo(sComponentPath & "\" & asmName)
-			FileVersionNumber = asmfileinfo.FileVersion.ToString()
+			FileVersionNumber = asmfileinfo.FileVersion
 		End If
 
 		Me.Text = sMenudesc & " @ " & sCompName & " (" & sUserId & ") Ver. " & FileVersionNumber
@@ -165,11 +163,10 @@ Public Class ICItemUnits
 	End Sub
 	Private Sub cmdsav_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSav.Click
 		Dim rSet As DataTable
-		Dim iresp As VariantType
 		Dim SaveRec As Boolean
 		misErrors = VariantType.Empty
 		If misErrors <= 0 And Len(Trim(itemunitdesc.Text)) <= 0 Then
-			iresp = MsgBox("Location Name not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
+			MsgBox("Location Name not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
 			misErrors = misErrors + 1
 		End If
 		If misErrors > 0 Then
@@ -257,8 +254,6 @@ Public Class ICItemUnits
 	End Sub
 
 	Private Sub FindNow()
-		Dim nosearch As Boolean
-
 		' A search clears the current code only when no unit is picked or being entered.
 		If AddMode = VariantType.Empty And CurRec <= 0 Then itemunitcode.Text = 0
 		' Grid setup indexes columns 0 and 1, and the double-click handler reads the "UnitCode"
@@ -271,7 +266,6 @@ Public Class ICItemUnits
 		End If
 		mFindQuery += "order by itemunitcode "
 
-		dtFindHelpData = New DataTable("FindHelpData")
 		dtFindHelpData = getdata(dsnCompType, dsnCompStr, mFindQuery)
 		GridFind.DataSource = dtFindHelpData.DefaultView
 
